@@ -28,8 +28,8 @@ Public Class AppSplash
 
 #Region "Next"
     Private Sub BtnNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnNext.Click
-        ' This local hides the namespace-level ShowWelcome, so the shared value is reached as
-        ' EVDAZA.ShowWelcome below.
+        ' This local hides Globals.ShowWelcome, so the shared value is reached as
+        ' Globals.ShowWelcome below.
         Dim ShowWelcome As String
         Dim ErrorString As String
         If Me.ChkWelcome.Checked Then
@@ -42,7 +42,7 @@ Public Class AppSplash
             MsgBox("Error Occurred, save values" & Chr(13) & ErrorString)
         Else
             ' The shared value changes only after the registry write succeeds.
-            EVDAZA.ShowWelcome = ShowWelcome
+            Globals.ShowWelcome = ShowWelcome
 
         End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
