@@ -157,7 +157,7 @@ Public Class EVDAZAMain
         End If
 
         'Get the data from the Registry
-        Dim strUnits As String = Globals.GetRegistryEntry("units")
+        Dim strUnits As String = Globals.GetRegistryEntry("UNITS")
         Dim strLH As String = Globals.GetRegistryEntry("LH")
         Dim strShowWelcome As String = Globals.GetRegistryEntry("Welcome")
 
@@ -170,7 +170,7 @@ Public Class EVDAZAMain
             Try
                 vbDialog = frmprefs.ShowDialog(Me)
                 If vbDialog = DialogResult.OK Then
-                    strUnits = Globals.GetRegistryEntry("units")
+                    strUnits = Globals.GetRegistryEntry("UNITS")
                     strLH = Globals.GetRegistryEntry("LH")
                     strShowWelcome = Globals.GetRegistryEntry("Welcome")
                     Globals.Units = strUnits
@@ -229,7 +229,7 @@ Public Class EVDAZAMain
             Try
                 vbDialog = frmprefs.ShowDialog(Me)
                 If vbDialog = DialogResult.OK Then
-                    strUnits = Globals.GetRegistryEntry("units")
+                    strUnits = Globals.GetRegistryEntry("UNITS")
                     strLH = Globals.GetRegistryEntry("LH")
                     Globals.Units = strUnits
                     Globals.LH = strLH

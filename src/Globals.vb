@@ -148,15 +148,19 @@ Public NotInheritable Class Globals
             ' overwrite any saved Units and LH, and reset Welcome to "1".
             subkey = subkey.CreateSubKey("Software\\JBLPRO_EVDAZA\\")
             Pathkey = Pathkey.OpenSubKey("Software\\JBLPRO_EVDAZA\\", True)
-            subkey.SetValue("Units", "")
+            subkey.SetValue("UNITS", "")
             subkey.SetValue("LH", "")
             subkey.SetValue("Welcome", "1")
             Dim security As New System.Security.AccessControl.RegistrySecurity()
             ' If setting this rule on the key throws, the values written above stay in place. The
-            ' call only returns False with the message in RtnErr.
+            ' call only returns False with the message in RtnErr. A platform without access rules
+            ' on the registry (Mono) skips the rule and keeps the key as written.
             Dim rule As New System.Security.AccessControl.RegistryAccessRule("Everyone", System.Security.AccessControl.RegistryRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
             security.SetAccessRule(rule)
-            subkey.SetAccessControl(security)
+            Try
+                subkey.SetAccessControl(security)
+            Catch ex As PlatformNotSupportedException
+            End Try
             'end new code to fix permissions for the registry key.
         Catch ex As Exception
             blnRtn = False
