@@ -1548,9 +1548,8 @@ Public Class EVDAZAParams
             fValid = False
         End If
         If fValid = False Then
-            ' btnOK has DialogResult OK, which the button copies to the form before Click is
-            ' raised. Resetting it to None here keeps the dialog open so the user can correct the
-            ' input.
+            ' btnOK has no DialogResult of its own, so None here keeps the dialog open and the
+            ' user can correct the input.
             Me.DialogResult = DialogResult.None
         Else
             ' These values are remembered only after a fully valid OK, and Load reads them back to
@@ -1564,6 +1563,8 @@ Public Class EVDAZAParams
             ' here must keep that numbering.
             LastSquare = mSquare
             Lasthex = mHex
+            ' Only a fully valid OK closes the dialog, with OK.
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 End Class
