@@ -220,7 +220,7 @@ Public Class FrmPrintPreview
     End Sub
 
     Private Sub FrmNewDesign_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        PaintScreen(GetActiveWindow(), False)
+        PaintScreen(Me.Handle, False)
     End Sub
 
     Private WithEvents m_PrintDocument As System.Drawing.Printing.PrintDocument

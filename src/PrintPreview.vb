@@ -217,6 +217,9 @@ Public Class PrintPreview
             ' Windows.
             printdialog.UseEXDialog = True
             If printdialog.ShowDialog = DialogResult.OK Then
+                ' The preview control leaves its own controller on the document, which would keep
+                ' the page from the printer.
+                printdialog.Document.PrintController = New Printing.StandardPrintController
                 printdialog.Document.Print()
             End If
         Catch ex As Exception
