@@ -50,29 +50,24 @@ Module Ui
     Sub AnswerWhere(fits As Func(Of Form, Boolean), start As Action, ParamArray steps As Action(Of Form)())
         Dim f As Form = Nothing
         Dim done As Integer = 0
+        Dim busy As Boolean = False
         Dim failure As Exception = Nothing
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick,
-            Sub()
-                If f Is Nothing Then f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso fits(o))
-                If f Is Nothing OrElse failure IsNot Nothing Then Return
-                tmr.Stop()
-                Try
-                    Assert.True(f.Visible, "the form closed before step " & (done + 1))
-                    steps(done).Invoke(f)
-                    done += 1
-                    If done < steps.Length Then tmr.Start()
-                Catch ex As Exception
-                    failure = ex
-                    f.Close()
-                End Try
-            End Sub
-        tmr.Start()
-        Try
-            start()
-        Finally
-            tmr.Dispose()
-        End Try
+        Ticking(Sub()
+                    If busy OrElse failure IsNot Nothing OrElse done = steps.Length Then Return
+                    If f Is Nothing Then f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso fits(o))
+                    If f Is Nothing Then Return
+                    busy = True
+                    Try
+                        Assert.True(f.Visible, "the form closed before step " & (done + 1))
+                        steps(done).Invoke(f)
+                        done += 1
+                    Catch ex As Exception
+                        failure = ex
+                        f.Close()
+                    Finally
+                        busy = False
+                    End Try
+                End Sub, start)
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Assert.True(f IsNot Nothing, "no form showed")
         Assert.True(done = steps.Length, "the form closed before step " & (done + 1))
@@ -101,22 +96,25 @@ Module Ui
     ''' </summary>
     Function Messages(start As Action) As List(Of String)
         Dim texts As New List(Of String)
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.GetType.Name = "MessageBoxForm").ToList
-                    texts.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    f.Close()
-                Next
-            End Sub
-        tmr.Start()
-        Try
-            start()
-        Finally
-            tmr.Dispose()
-        End Try
+        Ticking(Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.GetType.Name = "MessageBoxForm").ToList
+                        texts.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                        f.Close()
+                    Next
+                End Sub, start)
         Return texts
     End Function
+
+    ''' <summary>
+    ''' Runs start while tick runs every 50 ms in whatever message loop start enters.
+    ''' </summary>
+    Private Sub Ticking(tick As Action, start As Action)
+        Using tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub() tick()
+            tmr.Start()
+            start()
+        End Using
+    End Sub
 
     ''' <summary>
     ''' Writes the preferences to the registry as Preferences would and starts the main window as
