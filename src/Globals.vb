@@ -121,6 +121,7 @@ Public NotInheritable Class Globals
         If subkey Is Nothing Then
             Return False
         Else
+            subkey.Close()
             Return True
         End If
     End Function
@@ -134,7 +135,8 @@ Public NotInheritable Class Globals
         If regKey Is Nothing Then
             Return ""
         Else
-            Return regKey.GetValue(SubKey, "").ToString
+            GetRegistryEntry = regKey.GetValue(SubKey, "").ToString
+            regKey.Close()
         End If
     End Function
     Public Shared Function CreateRegistryHive(ByRef RtnErr As String) As Boolean
@@ -153,15 +155,19 @@ Public NotInheritable Class Globals
             subkey.SetValue("Welcome", "1")
             Dim security As New System.Security.AccessControl.RegistrySecurity()
             ' If setting this rule on the key throws, the values written above stay in place. The
-            ' call only returns False with the message in RtnErr. A platform without access rules
+            ' call only returns False with the message in RtnErr. The rule grants full control to the
+            ' current user, not to every account. A platform without Windows accounts or access rules
             ' on the registry (Mono) skips the rule and keeps the key as written.
-            Dim rule As New System.Security.AccessControl.RegistryAccessRule("Everyone", System.Security.AccessControl.RegistryRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
-            security.SetAccessRule(rule)
+            Dim rule As New System.Security.AccessControl.RegistryAccessRule(Environment.UserDomainName & "\" & Environment.UserName, System.Security.AccessControl.RegistryRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
             Try
+                security.SetAccessRule(rule)
                 subkey.SetAccessControl(security)
+            Catch ex As System.Security.Principal.IdentityNotMappedException
             Catch ex As PlatformNotSupportedException
             End Try
             'end new code to fix permissions for the registry key.
+            Pathkey.Close()
+            subkey.Close()
         Catch ex As Exception
             blnRtn = False
             RtnErr = ex.Message
@@ -178,6 +184,7 @@ Public NotInheritable Class Globals
             ' returns False. CreateRegistryHive must have run first.
             regKey = regKey.OpenSubKey("Software\\JBLPRO_EVDAZA\\", True)
             regKey.SetValue(SubKey, SubValue)
+            regKey.Close()
         Catch ex As Exception
             blnRtn = False
             rtnErr = ex.Message
