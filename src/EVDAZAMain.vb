@@ -303,6 +303,11 @@ Public Class EVDAZAMain
             TextString = encoding.GetString(Content) 'convert from ascii to characters and numbers
             ' A tab inside any field would shift every later field by one position.
             strArray = Split(TextString, vbTab)
+            ' A file with fewer than the nine fields is not a design, and the open report stays.
+            If UBound(strArray) < 8 Then
+                MsgBox("The file " & OpenFileDialog1.FileName & " is not a Distributed System Design file.")
+                Exit Sub
+            End If
             ' Process by assigning values to screen
             'Close the print preview if it is still open
             Dim vbDialog As DialogResult

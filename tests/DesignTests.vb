@@ -91,11 +91,15 @@ Public Class DesignTests
     End Sub
 
     <Fact>
-    Sub OpenDesign_FillsNewDesign_AndOKOpensTheReport()
+    Sub OpenDesign_RefusesAShortFile_FillsNewDesign_AndOKOpensTheReport()
         OnUiThread(
             Sub()
                 Dim main As EVDAZAMain = StartMain("english", "4")
                 Dim file As String = NewFile()
+                IO.File.WriteAllText(file, String.Join(vbTab, "Hex Room", "01/02/2026", "44"))
+                Assert.Equal({"The file " & file & " is not a Distributed System Design file."},
+                             Messages(Sub() AnswerCommonDialog(Sub() main.menuFileOpen.PerformClick(), file, "Open")))
+                Assert.Empty(Application.OpenForms.OfType(Of EVDAZAParams))
                 IO.File.WriteAllText(file, String.Join(vbTab, "Hex Room", "01/02/2026", "44", "33", "11", "Control 412C/T -- 15W tap", "1", "-1", "3"))
                 Dim loaded As String = Nothing
                 Answer(Of EVDAZAParams)(Sub() AnswerCommonDialog(Sub() main.menuFileOpen.PerformClick(), file, "Open"),
