@@ -448,30 +448,31 @@ Public Class FrmNewDesign
                     x_coord = origin_y + view_scale * col_spacing
                     num_str = col_spacing.ToString("#0.0")
                     crVariousHeight = grph.MeasureString(num_str, numFont)
-                    iHorz = CInt(col_spacing * view_scale - iHorz) / 2
-                    iVert = iVert / 2
+                    iHorz = CInt(col_spacing * view_scale - crVariousHeight.Width) / 2
+                    iVert = crVariousHeight.Height / 2
                     grph.DrawString(num_str, numFont, New SolidBrush(Color.Black), origin_y + iHorz, CInt(y_coord - iVert), p)    'Distance from front wall
 
                     'Side Distance
                     If y_max > 1 Then
                         num_str = ms.ToString("#0.0")
                         crVariousHeight = grph.MeasureString(num_str, numFont)
-                        iHorz = CInt(ms * view_scale - iHorz) / 2
-                        iVert = iVert / 2
+                        iHorz = CInt(ms * view_scale - crVariousHeight.Width) / 2
+                        iVert = crVariousHeight.Height / 2
                         grph.DrawString(num_str, numFont, New SolidBrush(Color.Black), CInt(x_coord + iHorz), CInt(y_coord - iVert), p)    'distance from each speaker
                     End If
                     ' Distance from sidewall
                     If x_max > 1 Then
+                        num_str = ms.ToString("#0.0")
                         crVariousHeight = grph.MeasureString(num_str, numFont)
-                        iHorz = CInt(ms * view_scale - iHorz) / 2
-                        iVert = iVert / 2
+                        iHorz = CInt(ms * view_scale - crVariousHeight.Width) / 2
+                        iVert = crVariousHeight.Height / 2
                         grph.DrawString(num_str, numFont, New SolidBrush(Color.Black), CInt(x_coord + iVert), CInt(y_coord + iHorz), p)    'distance from each speaker
                     End If
                     'rowSpacing
                     num_str = row_spacing.ToString("#0.0")
                     crVariousHeight = grph.MeasureString(num_str, numFont)
-                    iHorz = CInt(row_spacing * view_scale - iHorz) / 2
-                    iVert = iVert / 2
+                    iHorz = CInt(row_spacing * view_scale - crVariousHeight.Width) / 2
+                    iVert = crVariousHeight.Height / 2
                     grph.DrawString(num_str, numFont, New SolidBrush(Color.Black), CInt(x_coord + iVert), origin_x + iHorz, p) 'distance from side
                 Else
 
@@ -507,15 +508,15 @@ Public Class FrmNewDesign
 
                     If y_max > 2 Then
                         num_str = col_spacing.ToString("0.0")
-                        grph.MeasureString(num_str, numFont)
-                        iHorz = CInt(col_spacing * view_scale - iHorz) / 2
-                        iVert = iVert / 2
+                        crVariousHeight = grph.MeasureString(num_str, numFont)
+                        iHorz = CInt(col_spacing * view_scale - crVariousHeight.Width) / 2
+                        iVert = crVariousHeight.Height / 2
                         grph.DrawString(num_str, numFont, New SolidBrush(Color.Black), origin_y + iHorz, CInt(y_coord - iVert), p)
                     End If
                     num_str = row_spacing.ToString("0.0")
-                    grph.MeasureString(num_str, numFont)
-                    iHorz = CInt(row_spacing * view_scale - iHorz) / 2
-                    iVert = iVert / 2
+                    crVariousHeight = grph.MeasureString(num_str, numFont)
+                    iHorz = CInt(row_spacing * view_scale - crVariousHeight.Width) / 2
+                    iVert = crVariousHeight.Height / 2
                     grph.DrawString(num_str, numFont, New SolidBrush(Color.Black), CInt(x_coord + iVert), origin_x + iHorz, p)
                 Else
                     x_coord = x_coord + 2 * view_scale * mb

@@ -604,28 +604,29 @@ Public Class FrmPrintPreview
                     x_coord = origin_y + view_scale * y_dist
                     valcnt_string = y_dist.ToString(disp)
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
-                    valcnt_width_remainder = CInt((y_dist * view_scale) - valcnt_width_remainder) / 2
-                    valcnt_width = valcnt_width / 2
+                    valcnt_width_remainder = CInt((y_dist * view_scale) - sizStringSize.Width) / 2
+                    valcnt_width = sizStringSize.Height / 2
                     e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), (origin_y + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
 
                     If y_max > 1 Then 'draws the the center horitzontal coverage if there's more than one on the vertical, otherwise no need to clutter up the drawing
                         valcnt_string = ms.ToString(disp)
                         sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
-                        valcnt_width_remainder = CInt((ms * view_scale) - valcnt_width_remainder) / 2
-                        valcnt_width = valcnt_width / 2
+                        valcnt_width_remainder = CInt((ms * view_scale) - sizStringSize.Width) / 2
+                        valcnt_width = sizStringSize.Height / 2
                         e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
                     End If
                     If x_max > 1 Then 'draws the the center horitzontal coverage if there's more than one on the vertical, otherwise no need to clutter up the drawing
+                        valcnt_string = ms.ToString(disp)
                         sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
-                        valcnt_width_remainder = CInt((ms * view_scale) - valcnt_width_remainder) / 2
-                        valcnt_width = valcnt_width / 2
+                        valcnt_width_remainder = CInt((ms * view_scale) - sizStringSize.Width) / 2
+                        valcnt_width = sizStringSize.Height / 2
                         e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), CInt(y_coord + valcnt_width_remainder), formatstring)
                     End If
 
                     valcnt_string = x_dist.ToString(disp)
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
-                    valcnt_width_remainder = CInt((x_dist * view_scale) - valcnt_width_remainder) / 2
-                    valcnt_width = valcnt_width / 2
+                    valcnt_width_remainder = CInt((x_dist * view_scale) - sizStringSize.Width) / 2
+                    valcnt_width = sizStringSize.Height / 2
                     e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), (origin_x + valcnt_width_remainder), formatstring)
 
                 Else
@@ -675,16 +676,16 @@ Public Class FrmPrintPreview
                     If y_max > 2 Then 'draws the the center horitzontal coverage if there's more than one on the vertical, otherwise no need to clutter up the drawing
                         valcnt_string = y_dist.ToString(disp0)
                         sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
-                        valcnt_width_remainder = CInt((y_dist * view_scale) - valcnt_width_remainder) / 2
-                        valcnt_width = valcnt_width / 2
+                        valcnt_width_remainder = CInt((y_dist * view_scale) - sizStringSize.Width) / 2
+                        valcnt_width = sizStringSize.Height / 2
                         e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), (origin_y + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
                     End If
 
                     valcnt_string = x_dist.ToString(disp0)
 
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
-                    valcnt_width_remainder = CInt((x_dist * view_scale) - valcnt_width_remainder) / 2
-                    valcnt_width = valcnt_width / 2
+                    valcnt_width_remainder = CInt((x_dist * view_scale) - sizStringSize.Width) / 2
+                    valcnt_width = sizStringSize.Height / 2
                     e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), (origin_x + valcnt_width_remainder), formatstring)
                 Else
                     x_coord = x_coord + 2 * view_scale * mb
