@@ -274,7 +274,7 @@ Public Class EVDAZAMain
     End Sub
 
     ''' <summary>
-    ''' Opens a .evdaza file and fills EVDAZAParams from it. The file is ASCII text split on tabs: 0
+    ''' Opens a .evdaza file and fills EVDAZAParams from it. The file is UTF-8 text split on tabs: 0
     ''' project name, 1 date, 2 length, 3 width, 4 height, 5 speaker model, 6 layout ("0" square,
     ''' "1" hex), 7 square spacing index, 8 hex spacing index.
     ''' </summary>
@@ -284,7 +284,7 @@ Public Class EVDAZAMain
         Dim blnShowAgain As Boolean = False
         Dim blnIsLoaded As Boolean = False
         'open a file
-        Dim encoding As New System.Text.ASCIIEncoding()
+        Dim encoding As New System.Text.UTF8Encoding()
         Dim out As System.IO.FileStream
         Dim Content As Byte()
         Dim TextString As String
@@ -298,9 +298,9 @@ Public Class EVDAZAMain
             ReDim Content(CInt(out.Length - 1))
             out.Read(Content, 0, CInt(out.Length))
             out.Close()
-            ' ASCIIEncoding turns every byte above 127 into "?", so non-ASCII characters in a name
-            ' or date do not survive loading.
-            TextString = encoding.GetString(Content) 'convert from ascii to characters and numbers
+            ' UTF-8 reads the same bytes as ASCII for plain text, and keeps accented letters in a name
+            ' or date.
+            TextString = encoding.GetString(Content) 'convert from UTF-8 to characters and numbers
             ' A tab inside any field would shift every later field by one position.
             strArray = Split(TextString, vbTab)
             ' A file with fewer than the nine fields is not a design, and the open report stays.

@@ -800,16 +800,19 @@ Public Class FrmNewDesign
             sline = sline & mSquare.ToString & vbTab
             sline = sline & mHex.ToString
             Dim oWriter As New System.IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
-            Dim oEncoder As New System.Text.ASCIIEncoding
+            Dim oEncoder As New System.Text.UTF8Encoding
 
-            ' ASCII uses one byte per character, so the string length sizes the buffer; non-ASCII
-            ' characters are written as "?".
-            Dim oBytes(sline.Length - 1) As Byte
+            ' UTF-8 may take more than one byte for a character, so the encoder sizes the buffer;
+            ' accented letters are kept.
+            Dim oBytes(oEncoder.GetByteCount(sline) - 1) As Byte
 
             'Write the data in Bytes array into the stream using different text encoding.
             oEncoder.GetBytes(sline, 0, sline.Length, oBytes, 0)
-            oWriter.Write(oBytes, 0, oBytes.Length)
-            oWriter.Close()
+            Try
+                oWriter.Write(oBytes, 0, oBytes.Length)
+            Finally
+                oWriter.Close()
+            End Try
         End If
 
     End Sub

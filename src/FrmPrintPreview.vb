@@ -920,18 +920,21 @@ Public Class FrmPrintPreview
             ' create the file
             Dim myfilestream As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
 
-            ' create ASCII encoder
-            Dim myencoder As New System.Text.ASCIIEncoding
+            ' create UTF-8 encoder
+            Dim myencoder As New System.Text.UTF8Encoding
 
             ' create array to hold bytes
-            Dim myarray(outstring.Length - 1) As Byte
+            Dim myarray(myencoder.GetByteCount(outstring) - 1) As Byte
 
             ' load bytes into array
             myencoder.GetBytes(outstring, 0, outstring.Length, myarray, 0)
 
             ' write bytes
-            myfilestream.Write(myarray, 0, myarray.Length)
-            myfilestream.Close()
+            Try
+                myfilestream.Write(myarray, 0, myarray.Length)
+            Finally
+                myfilestream.Close()
+            End Try
         End If
     End Sub
 

@@ -254,15 +254,18 @@ Public Class PrintPreview
             Dim filename As String = SaveFileDialog1.FileName
             ' FileMode.Create replaces any existing file with the same name.
             Dim fs As New IO.FileStream(filename, IO.FileMode.Create)
-            Dim w As New Text.ASCIIEncoding
-            ' ASCII gives one byte per character, so outline.Length bytes fit exactly. Characters
-            ' outside ASCII are written as "?". The outline always holds eight tabs, so the buffer
-            ' is never empty.
-            Dim bytedata(outline.Length - 1) As Byte
+            Dim w As New Text.UTF8Encoding
+            ' UTF-8 may take more than one byte for a character, so the encoder sizes the buffer
+            ' and accented letters are kept. The outline always holds eight tabs, so the buffer is
+            ' never empty.
+            Dim bytedata(w.GetByteCount(outline) - 1) As Byte
             w.GetBytes(outline, 0, outline.Length, bytedata, 0)
-            'write buffer to stream
-            fs.Write(bytedata, 0, bytedata.Length)
-            fs.Close()
+            'write buffer to stream; the file is closed even when the write fails
+            Try
+                fs.Write(bytedata, 0, bytedata.Length)
+            Finally
+                fs.Close()
+            End Try
 
         End If
 
