@@ -1538,11 +1538,9 @@ Public Class EVDAZAParams
         End If
         ' The String on the right converts to Double with current-culture rules, so the limit is
         ' 1.6. Example: width 8 with a = 1.559 gives 5.1 and passes, while width 2 gives 1.28 and
-        ' is rejected. This test sits after the End If of the validation chain, so it runs even
-        ' when an earlier check failed. It then uses whatever mwidth and a hold from the last pass
-        ' that reached the calculation. If both are still zero, 0 / 0 is NaN and the comparison is
-        ' False.
-        If mLayout = 1 And mwidth / a <= "1" & sDecSep & "6" Then
+        ' is rejected. This test sits after the End If of the validation chain, so it runs only
+        ' when every earlier check passed and mwidth and a hold this pass's values.
+        If fValid And mLayout = 1 And mwidth / a <= "1" & sDecSep & "6" Then
             MsgBox("This room is too narrow for the Hexagonal layout selected." & Chr(13) & Chr(10) &
                "Please choose a Square layout.", MsgBoxStyle.OkCancel, "Layout/Spacing Error")
             fValid = False
