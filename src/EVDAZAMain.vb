@@ -252,6 +252,7 @@ Public Class EVDAZAMain
         If strShowWelcome = "1" Then
             Dim frm As New AppSplash
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 

@@ -698,7 +698,8 @@ Public Class FrmNewDesign
 
         Dim preview_window As PrintPreview
 
-        ' Get a Form image.
+        ' Get a Form image, releasing the one from the last print.
+        If m_PrintBitmap IsNot Nothing Then m_PrintBitmap.Dispose()
         m_PrintBitmap = GetFormImage()
 
         ' Make the PrintDocument.
@@ -709,6 +710,7 @@ Public Class FrmNewDesign
         preview_window = New PrintPreview
         preview_window.PrintPreviewControl1.Document = m_PrintDocument
         preview_window.ShowDialog()
+        preview_window.Dispose()
 
     End Sub
 
@@ -743,6 +745,8 @@ Public Class FrmNewDesign
 
         ' Release the Graphics' device context.
         gr.ReleaseHdc(bm_hDC)
+        me_gr.Dispose()
+        gr.Dispose()
 
         ' Return the result.
         Return bm
