@@ -14,7 +14,7 @@ Public Class AppSplash
 #End Region
 
 #Region "Splash Load"
-    Private Sub WizWelcome_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AppSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The box is the inverse of the stored value: "1" leaves it clear, and any other value,
         ' empty included, ticks it.
         If ShowWelcome = "1" Then

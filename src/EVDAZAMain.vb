@@ -141,7 +141,7 @@ Public Class EVDAZAMain
     ''' Startup. Creates the registry hive if it is missing and reads units, LH and Welcome. It ends
     ''' the program if the hive cannot be made or if preferences are cancelled.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EVDAZAMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strError As String
         Dim bDoPrefs As Boolean = False
         Dim frmprefs As frmPreferences

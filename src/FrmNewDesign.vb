@@ -781,7 +781,7 @@ Public Class FrmNewDesign
         ' End the page.
         e.HasMorePages = False
     End Sub
-    Private Sub MenuItem1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuPrint.Click
+    Private Sub MnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuPrint.Click
         btnPrint_Click()
     End Sub
 

@@ -219,7 +219,7 @@ Public Class FrmPrintPreview
 
     End Sub
 
-    Private Sub FrmNewDesign_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub FrmPrintPreview_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         PaintScreen(Me.Handle, False)
     End Sub
 
@@ -890,7 +890,7 @@ Public Class FrmPrintPreview
 
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuPrint.Click
+    Private Sub MnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuPrint.Click
         btnPrint_Click()
     End Sub
 
@@ -946,7 +946,7 @@ Public Class FrmPrintPreview
         Me.Close()
     End Sub
 
-    Private Sub FrmNewDesign_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPrintPreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Loading this form opens the preview at once. Opacity 0 then hides this form, leaving the
         ' preview window as the visible report.
         btnPrint_Click()

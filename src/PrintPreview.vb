@@ -208,7 +208,7 @@ Public Class PrintPreview
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
+    Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         'create printer dialog
         Try
             Dim printdialog As New PrintDialog
