@@ -30,7 +30,7 @@ Partial Class EVDAZAMain
     Friend WithEvents MenuHelp As System.Windows.Forms.MenuItem
     Friend WithEvents MenuHelpEVDAZA As System.Windows.Forms.MenuItem
     Friend WithEvents mnuMain As System.Windows.Forms.MainMenu
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuFileExit As System.Windows.Forms.MenuItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
@@ -44,7 +44,7 @@ Partial Class EVDAZAMain
         Me.MenuFile = New System.Windows.Forms.MenuItem()
         Me.menuFileOpen = New System.Windows.Forms.MenuItem()
         Me.MenuItem6 = New System.Windows.Forms.MenuItem()
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem()
+        Me.MenuFileExit = New System.Windows.Forms.MenuItem()
         Me.MenuEVDAZA = New System.Windows.Forms.MenuItem()
         Me.MenuEVDAZANew = New System.Windows.Forms.MenuItem()
         Me.MenuEVDAZASubWoofer = New System.Windows.Forms.MenuItem()
@@ -66,7 +66,7 @@ Partial Class EVDAZAMain
         'MenuFile
         '
         Me.MenuFile.Index = 0
-        Me.MenuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuFileOpen, Me.MenuItem6, Me.MenuItem1})
+        Me.MenuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuFileOpen, Me.MenuItem6, Me.MenuFileExit})
         Me.MenuFile.Text = "File"
         '
         'menuFileOpen
@@ -79,10 +79,10 @@ Partial Class EVDAZAMain
         Me.MenuItem6.Index = 1
         Me.MenuItem6.Text = "-"
         '
-        'MenuItem1
+        'MenuFileExit
         '
-        Me.MenuItem1.Index = 2
-        Me.MenuItem1.Text = "Exit"
+        Me.MenuFileExit.Index = 2
+        Me.MenuFileExit.Text = "Exit"
         '
         'MenuEVDAZA
         '

@@ -270,7 +270,7 @@ Public Class EVDAZAMain
         End Try
     End Sub
 
-    Private Sub MenuItem1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub MenuFileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFileExit.Click
         Me.Close() 'closes the form
     End Sub
 

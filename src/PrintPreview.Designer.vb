@@ -20,7 +20,7 @@ Partial Class PrintPreview
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     Friend WithEvents PrintPreviewControl1 As System.Windows.Forms.PrintPreviewControl
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CboZoom As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents BtnPrint As System.Windows.Forms.Button
@@ -28,7 +28,7 @@ Partial Class PrintPreview
     Friend WithEvents BtnRevise As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.PrintPreviewControl1 = New System.Windows.Forms.PrintPreviewControl
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.CboZoom = New System.Windows.Forms.ComboBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.BtnPrint = New System.Windows.Forms.Button
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
@@ -45,14 +45,14 @@ Partial Class PrintPreview
         Me.PrintPreviewControl1.TabIndex = 0
         Me.PrintPreviewControl1.Zoom = 0.75
         '
-        'ComboBox1
+        'CboZoom
         '
-        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox1.Items.AddRange(New Object() {"10%", "25%", "50%", "75%", "100%", "150%", "200%"})
-        Me.ComboBox1.Location = New System.Drawing.Point(56, 3)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(121, 21)
-        Me.ComboBox1.TabIndex = 2
+        Me.CboZoom.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CboZoom.Items.AddRange(New Object() {"10%", "25%", "50%", "75%", "100%", "150%", "200%"})
+        Me.CboZoom.Location = New System.Drawing.Point(56, 3)
+        Me.CboZoom.Name = "CboZoom"
+        Me.CboZoom.Size = New System.Drawing.Size(121, 21)
+        Me.CboZoom.TabIndex = 2
         '
         'Label1
         '
@@ -92,7 +92,7 @@ Partial Class PrintPreview
         Me.Controls.Add(Me.BtnSave)
         Me.Controls.Add(Me.BtnPrint)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.CboZoom)
         Me.Controls.Add(Me.PrintPreviewControl1)
         Me.Name = "PrintPreview"
         Me.ShowInTaskbar = False

@@ -168,25 +168,25 @@ Public Class PrintPreview
         PrintPreviewControl1.Width = Me.Width - 50
         ' Leaves room for the zoom row plus a 50 px margin. Example: with Me.Height 620, combo Top
         ' 3 and Height 21, the preview is 620 - 3 - 21 - 50 = 546 px tall.
-        PrintPreviewControl1.Height = Me.Height - ComboBox1.Top - ComboBox1.Height - 50
+        PrintPreviewControl1.Height = Me.Height - CboZoom.Top - CboZoom.Height - 50
         ' Top is set only here. Resize changes the preview's size but not its position.
-        PrintPreviewControl1.Top = ComboBox1.Top + ComboBox1.Height + 2
+        PrintPreviewControl1.Top = CboZoom.Top + CboZoom.Height + 2
         PrintPreviewControl1.Zoom = 1.0
         ' Selecting "100%" raises SelectedIndexChanged, which sets the same zoom again and keeps
         ' the list in step with the control.
-        ComboBox1.SelectedItem = "100%"
+        CboZoom.SelectedItem = "100%"
     End Sub
 
     Private Sub PrintPreview_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         'resize form
         PrintPreviewControl1.Width = Me.Width - 50
-        PrintPreviewControl1.Height = Me.Height - ComboBox1.Top - ComboBox1.Height - 50
+        PrintPreviewControl1.Height = Me.Height - CboZoom.Top - CboZoom.Height - 50
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub CboZoom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboZoom.SelectedIndexChanged
         'use zoom based upon which option is selected
         Dim mvalue As String
-        mvalue = ComboBox1.SelectedItem
+        mvalue = CboZoom.SelectedItem
         ' The list is a DropDownList holding exactly these seven items, so no other value can
         ' arrive here.
         Select Case mvalue

@@ -27,7 +27,7 @@ Partial Class frmSubUtility
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents BtnCalc As System.Windows.Forms.Button
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents BtnDone As System.Windows.Forms.Button
     Friend WithEvents m_Number As System.Windows.Forms.TextBox
     Friend WithEvents m_model As System.Windows.Forms.ComboBox
     Friend WithEvents m_Connection As System.Windows.Forms.ComboBox
@@ -55,7 +55,7 @@ Partial Class frmSubUtility
         Me.m_bass = New System.Windows.Forms.ComboBox
         Me.m_Placement = New System.Windows.Forms.ComboBox
         Me.m_acoustics = New System.Windows.Forms.ComboBox
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.BtnDone = New System.Windows.Forms.Button
         Me.m_total = New System.Windows.Forms.Label
         Me.Label9 = New System.Windows.Forms.Label
         Me.SuspendLayout()
@@ -184,13 +184,13 @@ Partial Class frmSubUtility
         Me.m_acoustics.Size = New System.Drawing.Size(272, 21)
         Me.m_acoustics.TabIndex = 6
         '
-        'Button2
+        'BtnDone
         '
-        Me.Button2.Location = New System.Drawing.Point(272, 320)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(75, 23)
-        Me.Button2.TabIndex = 8
-        Me.Button2.Text = "Done"
+        Me.BtnDone.Location = New System.Drawing.Point(272, 320)
+        Me.BtnDone.Name = "BtnDone"
+        Me.BtnDone.Size = New System.Drawing.Size(75, 23)
+        Me.BtnDone.TabIndex = 8
+        Me.BtnDone.Text = "Done"
         '
         'm_total
         '
@@ -215,7 +215,7 @@ Partial Class frmSubUtility
         Me.ClientSize = New System.Drawing.Size(624, 389)
         Me.Controls.Add(Me.Label9)
         Me.Controls.Add(Me.m_total)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.BtnDone)
         Me.Controls.Add(Me.m_acoustics)
         Me.Controls.Add(Me.m_Placement)
         Me.Controls.Add(Me.m_bass)

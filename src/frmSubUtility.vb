@@ -1071,7 +1071,7 @@ Partial Public Class frmSubUtility
     ''' <summary>
     ''' Removal from FormsCollection.Forms happens in Dispose, not in this handler.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub BtnDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDone.Click
         Me.Close()
     End Sub
 

@@ -134,7 +134,7 @@ Public Class ProgramTests
                 report.MnuClose.PerformClick()
                 Assert.Equal(DialogResult.OK, report.DialogResult)
                 Assert.True(report.IsDisposed)
-                main.MenuItem1.PerformClick()
+                main.MenuFileExit.PerformClick()
                 Assert.True(main.IsDisposed)
             End Sub)
     End Sub

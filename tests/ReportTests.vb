@@ -27,7 +27,7 @@ Public Class ReportTests
                                   "Recommended Amplifier Power (watts): 43.2"}
                     Assert.Contains(line, text.Replace("ﬁ", "fi"))
                 Next
-                preview.ComboBox1.SelectedItem = "50%"
+                preview.CboZoom.SelectedItem = "50%"
                 Assert.Equal(0.5, preview.PrintPreviewControl1.Zoom)
             End Sub)
     End Sub

@@ -21,7 +21,7 @@ Public Class SubUtilityTests
                                              Choose(f, "20", "Control 24C or CT (non-Micro)", "Low impedance", "General bass", "Some near walls, some away from walls", "Neither reverberant nor dead")
                                              f.BtnCalc.PerformClick()
                                              total = f.m_total.Text
-                                             f.Button2.PerformClick()
+                                             f.BtnDone.PerformClick()
                                          End Sub)
                 Assert.Equal("3.8", total)
             End Sub)
