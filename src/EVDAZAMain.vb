@@ -286,7 +286,7 @@ Public Class EVDAZAMain
         Dim blnIsLoaded As Boolean = False
         'open a file
         Dim encoding As New System.Text.UTF8Encoding()
-        Dim out As System.IO.FileStream
+        Dim inFile As System.IO.FileStream
         Dim Content As Byte()
         Dim TextString As String
         Dim strArray As String()
@@ -294,11 +294,11 @@ Public Class EVDAZAMain
         'Let user choose a file
         OpenFileDialog1.Filter = "Distributed System Design Files (*.evdaza)|*.evdaza"
         If OpenFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            out = New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            inFile = New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             'Now read it
-            ReDim Content(CInt(out.Length - 1))
-            out.Read(Content, 0, CInt(out.Length))
-            out.Close()
+            ReDim Content(CInt(inFile.Length - 1))
+            inFile.Read(Content, 0, CInt(inFile.Length))
+            inFile.Close()
             ' UTF-8 reads the same bytes as ASCII for plain text, and keeps accented letters in a name
             ' or date.
             TextString = encoding.GetString(Content) 'convert from UTF-8 to characters and numbers
@@ -428,7 +428,7 @@ Public Class EVDAZAMain
 
         TextString = Nothing
         strArray = Nothing
-        out = Nothing
+        inFile = Nothing
         Content = Nothing
         encoding = Nothing
         frm = Nothing

@@ -287,13 +287,13 @@ Public Class EVDAZAParams
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim fValid As Boolean = True
-        Dim stemp, stemp1, stemp2 As String
+        Dim sWidth, sLength, sHeight As String
 
         If RdoSquare.Checked Then mLayout = 0
         If rdoHex.Checked Then mLayout = 1
-        stemp = txtWidth.Text
-        stemp1 = txtLength.Text
-        stemp2 = txtHeight.Text
+        sWidth = txtWidth.Text
+        sLength = txtLength.Text
+        sHeight = txtHeight.Text
         mspeaker = cmdSpkrMdl.SelectedItem
         ' Both indices are reset on each click, so a spacing index from an earlier attempt cannot
         ' survive a layout change.
@@ -318,33 +318,33 @@ Public Class EVDAZAParams
         If mLayout = -1 Or (mLayout = 0 And mSquare = -1) Or (mLayout = 1 And mHex = -1) Then
             MsgBox("Please check your layout and spacing selections.", MsgBoxStyle.OkCancel, "Data Entry Error")
             fValid = False
-        ElseIf Not IsNumeric(stemp) Or Not IsNumeric(stemp1) Or Not IsNumeric(stemp2) Then
+        ElseIf Not IsNumeric(sWidth) Or Not IsNumeric(sLength) Or Not IsNumeric(sHeight) Then
             MsgBox("Length, width and height must be numeric.", MsgBoxStyle.OkCancel, "Data Entry Error")
             fValid = False
-        ElseIf IsNumeric(stemp) And CDbl(stemp) < 0 Or
-        IsNumeric(stemp1) And CDbl(stemp1) < 0 Or
-        IsNumeric(stemp2) And CDbl(stemp2) < 0 Then
+        ElseIf IsNumeric(sWidth) And CDbl(sWidth) < 0 Or
+        IsNumeric(sLength) And CDbl(sLength) < 0 Or
+        IsNumeric(sHeight) And CDbl(sHeight) < 0 Then
             ' VB's And binds tighter than Or, so each IsNumeric test pairs with its own CDbl test
             ' in the condition above.
             MsgBox("Length, width and height must be numeric and greater than 0.", MsgBoxStyle.OkCancel, "Data Entry Error")
             fValid = False
-        ElseIf CDbl(stemp2) <= CDbl(lisn_hgt) Then
+        ElseIf CDbl(sHeight) <= CDbl(lisn_hgt) Then
             ' Every spacing formula multiplies by mheight - lisn_hgt. An equal or lower ceiling
             ' would give zero or negative spacing, and zero spacing makes the count area / 0,
             ' which is infinite.
             MsgBox("Please check room dimensions." & Chr(13) & Chr(10) &
                    "Ceiling height must be greater than listener height.", MsgBoxStyle.OkCancel, "Data Entry Error")
             fValid = False
-        ElseIf CDbl(stemp1) < CDbl(stemp) Then
+        ElseIf CDbl(sLength) < CDbl(sWidth) Then
             ' A length equal to the width passes; only a shorter length is rejected.
             MsgBox("Please check room dimensions." & Chr(13) & Chr(10) &
                    "Length must be greater than width.", MsgBoxStyle.OkCancel, "Data Entry Error")
             fValid = False
-        ElseIf CDbl(stemp2) < 0 Or CDbl(stemp1) < 0 Or CDbl(stemp) < 0 Then
+        ElseIf CDbl(sHeight) < 0 Or CDbl(sLength) < 0 Or CDbl(sWidth) < 0 Then
             MsgBox("Please check room dimensions." & Chr(13) & Chr(10) &
            "Negative numbers are not allowed.", MsgBoxStyle.OkCancel, "Data Entry Error")
             fValid = False
-        ElseIf CDbl(stemp2) = 0 Or CDbl(stemp1) = 0 Or CDbl(stemp) = 0 Then
+        ElseIf CDbl(sHeight) = 0 Or CDbl(sLength) = 0 Or CDbl(sWidth) = 0 Then
             ' Zero passes the earlier < 0 tests and is caught here. A zero length or width would
             ' otherwise give zero speakers.
             MsgBox("Please check room dimensions." & Chr(13) & Chr(10) &
@@ -359,9 +359,9 @@ Public Class EVDAZAParams
         Else
             ' This is an implicit String-to-Double conversion with current-culture rules, the same
             ' rules IsNumeric and CDbl used above.
-            mwidth = stemp
-            mlength = stemp1
-            mheight = stemp2
+            mwidth = sWidth
+            mlength = sLength
+            mheight = sHeight
             ' Each branch matches a combo item's text exactly, including irregular spacing such as
             ' "8124-- 6W tap" and "Control 47LP-- 60W tap". Editing an item in the list without
             ' editing its string here sends that choice to the Else branch. mAlpha is an angle in

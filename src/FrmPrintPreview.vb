@@ -245,36 +245,36 @@ Public Class FrmPrintPreview
 
         PrintDialog1.Document = m_PrintDocument
 
-        Dim l_pw As New PrintPreview()
-        l_pw.PrintPreviewControl1.Document = m_PrintDocument
-        l_pw.MdiParent = System.Windows.Forms.Form.ActiveForm
+        Dim preview_window As New PrintPreview()
+        preview_window.PrintPreviewControl1.Document = m_PrintDocument
+        preview_window.MdiParent = System.Windows.Forms.Form.ActiveForm
 
         ' The preview window gets its own copy of every design value before Show. Changes made
         ' here afterwards do not reach it.
-        l_pw.newLayout = mLayout
-        l_pw.Square = mSquare
-        l_pw.Hex = mHex
+        preview_window.newLayout = mLayout
+        preview_window.Square = mSquare
+        preview_window.Hex = mHex
 
-        l_pw.length = mlength
-        l_pw.Newwidth = mwidth
-        l_pw.Newheight = mheight
-        l_pw.speaker = mspeaker
-        l_pw.Alpha = mAlpha
-        l_pw.Power = mPower
-        l_pw.sensitivity = msensitivity
-        l_pw.s = ms
-        l_pw.N = mN
-        l_pw.a = ma
-        l_pw.b = mb
-        l_pw.add_spl = madd_spl
-        l_pw.Layout_type = sLayout_type
-        l_pw.SpacingSelection = sSpacingSelection
-        l_pw.Variation = sVariation
-        l_pw.lisn_hgt = mlisn_hgt
-        l_pw.ProjectName = mProjectName
-        l_pw.ProjectDate = mProjectDate
-        l_pw.Text = mProjectName
-        l_pw.Show()
+        preview_window.length = mlength
+        preview_window.Newwidth = mwidth
+        preview_window.Newheight = mheight
+        preview_window.speaker = mspeaker
+        preview_window.Alpha = mAlpha
+        preview_window.Power = mPower
+        preview_window.sensitivity = msensitivity
+        preview_window.s = ms
+        preview_window.N = mN
+        preview_window.a = ma
+        preview_window.b = mb
+        preview_window.add_spl = madd_spl
+        preview_window.Layout_type = sLayout_type
+        preview_window.SpacingSelection = sSpacingSelection
+        preview_window.Variation = sVariation
+        preview_window.lisn_hgt = mlisn_hgt
+        preview_window.ProjectName = mProjectName
+        preview_window.ProjectDate = mProjectDate
+        preview_window.Text = mProjectName
+        preview_window.Show()
 
     End Sub
 
@@ -319,7 +319,7 @@ Public Class FrmPrintPreview
         ' Constants are built with the current decimal separator so CDbl parses them under any
         ' locale; with a comma separator "4" & "," & "5" gives 4.5, and a literal "4.5" would not
         ' parse that way.
-        Dim DECIM As Object = CDbl("4" & sDecSep & "5")
+        Dim square_grid_max_count As Object = CDbl("4" & sDecSep & "5")
         Dim len_side_wall_condition As Object = CDbl("1" & sDecSep & "6")
         Dim side_mod As Object = CDbl("0" & sDecSep & "6")
         Dim len_end_wall_condition As Object = CDbl("1" & sDecSep & "6")
@@ -355,7 +355,7 @@ Public Class FrmPrintPreview
         Dim y_dist As Double
 
         ' special cases for square layou and hex layout
-        If (mLayout = 0) Or (mN <= DECIM) Then
+        If (mLayout = 0) Or (mN <= square_grid_max_count) Then
 
             hor_coverage = mwidth / ms
             ' end wall checking begin
@@ -587,7 +587,7 @@ Public Class FrmPrintPreview
 
         ' draw speakers based on the layout selection
         ' square layout
-        If (mLayout = 0) Or (mN <= DECIM) Then
+        If (mLayout = 0) Or (mN <= square_grid_max_count) Then
             Do While y <= y_max
 
                 ' Page axes are swapped relative to the names. x_coord runs across the page along
@@ -796,7 +796,7 @@ Public Class FrmPrintPreview
         If speaker_count < 2 Then
             row_spacing = "N/A"
             col_spacing = "N/A"
-        ElseIf (mLayout = 0) Or (mN <= DECIM) Then
+        ElseIf (mLayout = 0) Or (mN <= square_grid_max_count) Then
             row_spacing = ms.ToString(disp0)
             col_spacing = ms.ToString(disp0)
         Else

@@ -343,33 +343,33 @@ Public Class PrintPreview
             ' Runs even if filling the dialog threw, so the dialog is always closed. Any exception
             ' still propagates afterwards.
             If OkToClose Then
-                Dim g As New FrmPrintPreview
+                Dim frmMaster As New FrmPrintPreview
                 ' Copies every result out of the dialog before it is disposed. The new preview is
                 ' shown modeless.
-                g.newLayout = frmEVDAZA.newLayout
-                g.Square = frmEVDAZA.Square
-                g.Hex = frmEVDAZA.Hex
-                g.length = frmEVDAZA.length
-                g.Newwidth = frmEVDAZA.Newwidth
-                g.Newheight = frmEVDAZA.Newheight
-                g.speaker = frmEVDAZA.speaker
-                g.Alpha = frmEVDAZA.Alpha
-                g.Power = frmEVDAZA.Power
-                g.sensitivity = frmEVDAZA.sensitivity
-                g.s = frmEVDAZA.s
-                g.N = frmEVDAZA.N
-                g.a = frmEVDAZA.a
-                g.b = frmEVDAZA.b
-                g.add_spl = frmEVDAZA.add_spl
-                g.Layout_type = frmEVDAZA.Layout_type
-                g.SpacingSelection = frmEVDAZA.SpacingSelection
-                g.Variation = frmEVDAZA.Variation
-                g.lisn_hgt = frmEVDAZA.lisn_hgt
-                g.ProjectName = frmEVDAZA.ProjectName
-                g.ProjectDate = frmEVDAZA.ProjectDate
+                frmMaster.newLayout = frmEVDAZA.newLayout
+                frmMaster.Square = frmEVDAZA.Square
+                frmMaster.Hex = frmEVDAZA.Hex
+                frmMaster.length = frmEVDAZA.length
+                frmMaster.Newwidth = frmEVDAZA.Newwidth
+                frmMaster.Newheight = frmEVDAZA.Newheight
+                frmMaster.speaker = frmEVDAZA.speaker
+                frmMaster.Alpha = frmEVDAZA.Alpha
+                frmMaster.Power = frmEVDAZA.Power
+                frmMaster.sensitivity = frmEVDAZA.sensitivity
+                frmMaster.s = frmEVDAZA.s
+                frmMaster.N = frmEVDAZA.N
+                frmMaster.a = frmEVDAZA.a
+                frmMaster.b = frmEVDAZA.b
+                frmMaster.add_spl = frmEVDAZA.add_spl
+                frmMaster.Layout_type = frmEVDAZA.Layout_type
+                frmMaster.SpacingSelection = frmEVDAZA.SpacingSelection
+                frmMaster.Variation = frmEVDAZA.Variation
+                frmMaster.lisn_hgt = frmEVDAZA.lisn_hgt
+                frmMaster.ProjectName = frmEVDAZA.ProjectName
+                frmMaster.ProjectDate = frmEVDAZA.ProjectDate
                 frmEVDAZA.Dispose()
                 Try
-                    g.Show()
+                    frmMaster.Show()
                 Finally
                     frmEVDAZA.Close()
                     frmEVDAZA.Dispose()
