@@ -229,9 +229,6 @@ Public Class FrmPrintPreview
     ' Holds the screen bitmap for printing
     Private m_PrintBitmap As Bitmap
 
-    Declare Function GetActiveWindow Lib "user32" () As IntPtr
-
-
     Private Declare Auto Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
 
     Public Sub btnPrint_Click()
@@ -335,8 +332,8 @@ Public Class FrmPrintPreview
         ' exact text equality, so any change to a speaker label moves it to 1.2.
         If mspeaker = "Control 42C -- 8 ohms direct" Or mspeaker = "Control 47HC -- 8 ohms direct" Or mspeaker = "Control 47LP -- 8 ohms direct" Or mspeaker = "Control 47C/T -- 8 ohms direct" Or mspeaker = "Control 227C, 6.5"" coax -- 8 ohms direct" Or mspeaker = "Control 226C/T, 6.5"" coax -- 8 ohms direct" Or mspeaker = "Control 328C, 8"" coax -- 8 ohms direct" Or mspeaker = "Control 322C, 12"" coax -- 8 ohms direct" Or mspeaker = "Control 321C, 12"" coax -- 8 ohms direct" Or mspeaker = "Control 25AV, 5.25"" 2-way -- 8 ohms direct" Or mspeaker = "Control 28, 8"" 2-way -- 8 ohms direct" Or mspeaker = "Control 25, 5.25"" 2-way -- 8 ohms direct" Or mspeaker = "Control 23, 3.5"" 2-way -- 8 ohms direct" Or mspeaker = "Control 26C, 6.5"" 2-way -- 16 ohms direct" Or mspeaker = "Control 24C, 4"" 2-way -- 16 ohms direct" Or mspeaker = "Control 24C Micro, 4.5"" 2-way -- 8 ohms direct" Then norm = CDbl("2" & sDecSep & "0") Else norm = CDbl("1" & sDecSep & "2")
 
-        Dim disp As Object = ("#0.0")
-        Dim disp0 As Object = ("0.0")
+        Dim disp As String = "#0.0"
+        Dim disp0 As String = "0.0"
 
         'variables for tick label center value position
         Dim valcnt_width As Integer
@@ -534,8 +531,6 @@ Public Class FrmPrintPreview
         formatstring.Alignment = StringAlignment.Center
         formatstring3.FormatFlags = StringFormatFlags.DirectionVertical
 
-        Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromHwnd(Me.Handle)
-
         drawpath.StartFigure()
         drawpath.AddRectangle(room_rect)
         my_region = New Region(drawpath)
@@ -606,28 +601,28 @@ Public Class FrmPrintPreview
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                     valcnt_width_remainder = CInt((y_dist * view_scale) - sizStringSize.Width) / 2
                     valcnt_width = sizStringSize.Height / 2
-                    e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), (origin_y + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
+                    e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), (origin_y + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
 
                     If y_max > 1 Then 'draws the the center horitzontal coverage if there's more than one on the vertical, otherwise no need to clutter up the drawing
                         valcnt_string = ms.ToString(disp)
                         sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                         valcnt_width_remainder = CInt((ms * view_scale) - sizStringSize.Width) / 2
                         valcnt_width = sizStringSize.Height / 2
-                        e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
+                        e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
                     End If
                     If x_max > 1 Then 'draws the the center horitzontal coverage if there's more than one on the vertical, otherwise no need to clutter up the drawing
                         valcnt_string = ms.ToString(disp)
                         sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                         valcnt_width_remainder = CInt((ms * view_scale) - sizStringSize.Width) / 2
                         valcnt_width = sizStringSize.Height / 2
-                        e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), CInt(y_coord + valcnt_width_remainder), formatstring)
+                        e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), CInt(y_coord + valcnt_width_remainder), formatstring)
                     End If
 
                     valcnt_string = x_dist.ToString(disp)
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                     valcnt_width_remainder = CInt((x_dist * view_scale) - sizStringSize.Width) / 2
                     valcnt_width = sizStringSize.Height / 2
-                    e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), (origin_x + valcnt_width_remainder), formatstring)
+                    e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), (origin_x + valcnt_width_remainder), formatstring)
 
                 Else
                     x_coord = x_coord + (view_scale * ms)
@@ -646,7 +641,7 @@ Public Class FrmPrintPreview
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                     valcnt_width_remainder = CInt((x_dist * view_scale) - valcnt_width_remainder) / 2
                     valcnt_width = valcnt_width / 2
-                    e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord), CInt(y_coord), formatstring)
+                    e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord), CInt(y_coord), formatstring)
                     speaker_count = speaker_count + 1
 
                     ' increment x dim in every speaker selection
@@ -678,7 +673,7 @@ Public Class FrmPrintPreview
                         sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                         valcnt_width_remainder = CInt((y_dist * view_scale) - sizStringSize.Width) / 2
                         valcnt_width = sizStringSize.Height / 2
-                        e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), (origin_y + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
+                        e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), (origin_y + valcnt_width_remainder), CInt(y_coord - valcnt_width), formatstring)
                     End If
 
                     valcnt_string = x_dist.ToString(disp0)
@@ -686,7 +681,7 @@ Public Class FrmPrintPreview
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                     valcnt_width_remainder = CInt((x_dist * view_scale) - sizStringSize.Width) / 2
                     valcnt_width = sizStringSize.Height / 2
-                    e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), (origin_x + valcnt_width_remainder), formatstring)
+                    e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord + valcnt_width), (origin_x + valcnt_width_remainder), formatstring)
                 Else
                     x_coord = x_coord + 2 * view_scale * mb
                 End If
@@ -704,7 +699,7 @@ Public Class FrmPrintPreview
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                     valcnt_width_remainder = CInt((x_dist * view_scale) - valcnt_width_remainder) / 2
                     valcnt_width = valcnt_width / 2
-                    e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord), CInt(y_coord), formatstring)
+                    e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord), CInt(y_coord), formatstring)
 
                     speaker_count = speaker_count + 1
 
@@ -743,7 +738,7 @@ Public Class FrmPrintPreview
                     sizStringSize = e.Graphics.MeasureString(valcnt_string, coverageFont)
                     valcnt_width_remainder = CInt((x_dist * view_scale) - valcnt_width_remainder) / 2
                     valcnt_width = valcnt_width / 2
-                    e.Graphics.DrawString(CStr(valcnt_string), coverageFont, New SolidBrush(Color.Black), CInt(x_coord), CInt(y_coord), formatstring)
+                    e.Graphics.DrawString(valcnt_string, coverageFont, New SolidBrush(Color.Black), CInt(x_coord), CInt(y_coord), formatstring)
 
                     speaker_count = speaker_count + 1
 

@@ -251,9 +251,8 @@ Public Class PrintPreview
             outline = outline & mLayout & vbTab
             outline = outline & mSquare.ToString & vbTab
             outline = outline & mHex.ToString
-            Dim filename As String = SaveFileDialog1.FileName
             ' FileMode.Create replaces any existing file with the same name.
-            Dim fs As New IO.FileStream(filename, IO.FileMode.Create)
+            Dim fs As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create)
             Dim w As New Text.UTF8Encoding
             ' UTF-8 may take more than one byte for a character, so the encoder sizes the buffer
             ' and accented letters are kept. The outline always holds eight tabs, so the buffer is
@@ -302,7 +301,7 @@ Public Class PrintPreview
             frmEVDAZA.txtHeight.Text = mheight.ToString
             frmEVDAZA.cmdSpkrMdl.SelectedItem = mspeaker
             'reload arch/algo and config
-            If mLayout = "0" Then
+            If mLayout = 0 Then
                 frmEVDAZA.RdoSquare.Checked = True
                 ' Variant indexes 0 to 4 map to the radio buttons below. Any other value checks
                 ' none of them.
@@ -319,7 +318,7 @@ Public Class PrintPreview
                         frmEVDAZA.rdoSqEdge2.Checked = True
                 End Select
             End If
-            If mLayout = "1" Then
+            If mLayout = 1 Then
                 frmEVDAZA.rdoHex.Checked = True
                 Select Case mHex.ToString
                     Case "0"

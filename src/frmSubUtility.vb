@@ -1063,8 +1063,7 @@ Partial Public Class frmSubUtility
         LblSubwoof.Text = sMessage
         ' The total is shown to one decimal in the current culture and is not rounded up to a
         ' whole subwoofer. For example, 3.825 is displayed as "3.8".
-        Dim stotal As String = ntotal.ToString("0.0")
-        m_total.Text = stotal
+        m_total.Text = ntotal.ToString("0.0")
 
     End Sub
 
