@@ -381,7 +381,7 @@ Public Class FrmNewDesign
         ' at 10 px give a 400 by 300 rectangle at (50, 40), with length across and width down.
         rect_width = x2 - y1
         rect_height = y2 - x1
-        r1 = New System.Drawing.Rectangle(50, 40, CInt(rect_width), CInt(rect_height))
+        r1 = New System.Drawing.Rectangle(origin_y, origin_x, CInt(rect_width), CInt(rect_height))
 
         rg = New System.Drawing.Region(path)
 
@@ -406,7 +406,7 @@ Public Class FrmNewDesign
         ' numbers and the speaker marks.
         If mlength < 100 Then
             p.Alignment = System.Drawing.StringAlignment.Near
-            xmid = 50
+            xmid = origin_y
 
         Else
             xmid = rect_width / 2
@@ -420,10 +420,10 @@ Public Class FrmNewDesign
         Else
             bmid = rect_width / 2
         End If
-        ' Just below the rectangle, which starts at 40, plus a 10 px gap: height 300 gives 350.
+        ' Just below the rectangle, which starts at origin_x, plus a 10 px gap: height 300 gives 350.
         ' All result labels are stacked from this value.
-        offset = 40 + rect_height + 10
-        side_width = 50 + rect_width
+        offset = origin_x + rect_height + 10
+        side_width = origin_y + rect_width
         side_height = rect_height / 2
 
         grph.DrawString("Side Wall " & mlength & " " & sUnits, fnt, New SolidBrush(Color.Black), xmid, tmid, p)

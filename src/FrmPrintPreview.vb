@@ -516,7 +516,7 @@ Public Class FrmPrintPreview
         h = draw_y - h
 
         'position of the room rectangle
-        Dim room_rect As New Rectangle(100, 90, h, v)
+        Dim room_rect As New Rectangle(origin_y, origin_x, h, v)
 
         Dim my_region As New System.Drawing.Region(drawpath)
         Dim printFont As New System.Drawing.Font("Arial", 10)
@@ -543,7 +543,7 @@ Public Class FrmPrintPreview
         'less confusing to stick it in the upper left hand corner of the room diagram
         If mlength < 100 Then
             formatstring.Alignment = StringAlignment.Near
-            length_statement_x = 100
+            length_statement_x = origin_y
         Else
             length_statement_x = ((h / 2) + 50)
         End If
@@ -553,8 +553,8 @@ Public Class FrmPrintPreview
         Dim width_statement_y As Integer = v / 2
         Dim length_statement_x2 As Integer
         If mlength < 100 Then length_statement_x2 = 50 Else length_statement_x2 = ((h / 2) + 50)
-        Dim length_statement_y2 As Integer = 90 + v + 10
-        Dim width_statement_x2 As Integer = 100 + h
+        Dim length_statement_y2 As Integer = origin_x + v + 10
+        Dim width_statement_x2 As Integer = origin_y + h
         Dim width_statement_y2 As Integer = v / 2
 
         e.Graphics.DrawString("Side Wall " & mlength & " " & units_str, printFont, New SolidBrush(Color.Black), length_statement_x, length_statement_y, formatstring)
@@ -587,7 +587,7 @@ Public Class FrmPrintPreview
 
                 ' Page axes are swapped relative to the names. x_coord runs across the page along
                 ' the room length and starts from y_dist. y_coord runs down the page across the
-                ' width and starts from x_dist. The 90 and 100 offsets match the room rectangle's
+                ' width and starts from x_dist. origin_x and origin_y match the room rectangle's
                 ' top-left corner.
                 y_coord = origin_x + view_scale * x_dist
 
