@@ -271,11 +271,11 @@ Public Class EVDAZAParams
                 If LastLayout = 1 Then
                     rdoHex.Checked = True
                     ' Indices 0 to 4 follow the same order as mHex in btnOK_Click.
-                    If Lasthex = "0" Then rdoHexMax12.Checked = True
-                    If Lasthex = "1" Then rdoHexMax26.Checked = True
-                    If Lasthex = "2" Then rdoHexEdge.Checked = True
-                    If Lasthex = "3" Then rdoHexEdge10.Checked = True
-                    If Lasthex = "4" Then rdoHexEdge17.Checked = True
+                    If LastHex = "0" Then rdoHexMax12.Checked = True
+                    If LastHex = "1" Then rdoHexMax26.Checked = True
+                    If LastHex = "2" Then rdoHexEdge.Checked = True
+                    If LastHex = "3" Then rdoHexEdge10.Checked = True
+                    If LastHex = "4" Then rdoHexEdge17.Checked = True
                 End If
             End If
         End If
@@ -1557,10 +1557,10 @@ Public Class EVDAZAParams
             LastWidth = txtWidth.Text
             LastLayout = mLayout
             LastSpeaker = cmdSpkrMdl.SelectedItem
-            ' Load compares LastSquare and Lasthex with the strings "0" to "4". The indices stored
+            ' Load compares LastSquare and LastHex with the strings "0" to "4". The indices stored
             ' here must keep that numbering.
             LastSquare = mSquare
-            Lasthex = mHex
+            LastHex = mHex
             ' Only a fully valid OK closes the dialog, with OK.
             Me.DialogResult = DialogResult.OK
         End If

@@ -1,9 +1,9 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.data
-Imports System.data.sqlclient
-Imports Microsoft.win32
+Imports System.Data
+Imports System.Data.SqlClient
+Imports Microsoft.Win32
 ''' <summary>
 ''' Process-wide settings kept in Shared fields. The private constructor prevents instances, so
 ''' every form reads and writes the same values.
@@ -79,7 +79,7 @@ Public NotInheritable Class Globals
             mLastSquare = Value
         End Set
     End Property
-    Public Shared Property Lasthex() As String
+    Public Shared Property LastHex() As String
         Get
             Return mLastHex
         End Get
@@ -165,7 +165,6 @@ Public NotInheritable Class Globals
             Catch ex As System.Security.Principal.IdentityNotMappedException
             Catch ex As PlatformNotSupportedException
             End Try
-            'end new code to fix permissions for the registry key.
             Pathkey.Close()
             subkey.Close()
         Catch ex As Exception
@@ -196,7 +195,7 @@ Public NotInheritable Class Globals
             Return "Password=" & mPWD & ";Persist Security Info=" & mPersistSecInfo & ";User ID=" & mUID & ";Initial Catalog=" & mCatalog & ";Data Source=" & mDataSource & ";"
         End Get
     End Property
-    Private Sub new()
+    Private Sub New()
     End Sub
     Public Shared ReadOnly Property AppName() As String
         Get
