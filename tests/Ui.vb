@@ -184,7 +184,7 @@ Public MustInherit Class FormTest
 End Class
 
 ''' <summary>
-''' The room the issues use: Demo Hall, 40 by 30 feet with a 10 foot ceiling, 8124 speakers on the
+''' A sample room: Demo Hall, 40 by 30 feet with a 10 foot ceiling, 8124 speakers on the
 ''' 3W tap.
 ''' </summary>
 Module Designs
